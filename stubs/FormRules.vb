@@ -1,6 +1,7 @@
 ' Stand-in for three rules of .NET's Windows Forms that Mono's lacks, as Form1 meets them:
-' - Load is raised once. Mono raises it again each time the handle is recreated, as setting
-'   ShowInTaskbar does in 显示主窗口, which would hide the debug window again at once.
+' - Once Load has run it is not raised again. Mono raises it each time the handle is recreated, as
+'   setting ShowInTaskbar does: in 显示主窗口 that would run Form1_Load again and hide the debug
+'   window at once. (Form1_Load's own ShowInTaskbar = False still raises it once more, nested.)
 ' - A recreated window keeps its place; Mono puts it at a default place.
 ' - Application.Exit raises FormClosed; Mono raises only FormClosing.
 ' src/EeeHelper.vbproj compiles this file in only where the OS is not Windows.
