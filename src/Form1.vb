@@ -163,14 +163,16 @@ Public Class Form1
         Ls7ToolStripMenuItem.Checked = False
 
         key = Registry.LocalMachine
-        subkey = key.OpenSubKey("SYSTEM")
-        ' OpenSubKey returns Nothing if the path is absent, and the next use of subkey then
-        ' throws.
-        subkey = subkey.OpenSubKey("CurrentControlSet\Control\Power\User\PowerSchemes")
+        key = key.OpenSubKey("SYSTEM")
+        ' OpenSubKey returns Nothing if the path is absent, and the next use of key or subkey
+        ' then throws.
+        subkey = key.OpenSubKey("CurrentControlSet\Control\Power\User\PowerSchemes")
+        key.Close()
 
         '开始遍历PowerSchemes
         intSubKeyCount = subkey.SubKeyCount
         sSubKeyList = subkey.GetSubKeyNames()
+        subkey.Close()
 
         For i = 0 To intSubKeyCount - 1
             PowerIDList(i) = "powercfg -setactive " & sSubKeyList(i)
