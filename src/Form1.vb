@@ -23,6 +23,7 @@ Public Class Form1
     Private PowerActiveValue As String
     Public bClockSound As Boolean
     Public bEnableHotkeys As Boolean
+    Private LastClockHour As Date
 
     Declare Auto Function RegisterHotKey Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal id As Integer, ByVal fsModifiers As Integer, ByVal vk As Integer) As Boolean
     Declare Auto Function UnRegisterHotKey Lib "user32.dll" Alias "UnregisterHotKey" (ByVal hwnd As IntPtr, ByVal id As Integer) As Boolean
@@ -104,7 +105,9 @@ Public Class Form1
         End If
 
         '整点报时
-        If Minute(Now()) = 0 And Second(Now()) = 0 And bClockSound Then
+        ' The timer can tick twice within the zero second, so each hour chimes only once.
+        If Minute(Now()) = 0 And Second(Now()) = 0 And bClockSound And LastClockHour <> Today.AddHours(Hour(Now())) Then
+            LastClockHour = Today.AddHours(Hour(Now()))
             NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info           '信息
             NotifyIcon1.BalloonTipTitle = "整点报时"                '标题
             ' The minute is always 0 here, so the text reads like "现在时间14:0！".
