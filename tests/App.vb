@@ -57,11 +57,7 @@ Friend Class App
         Return If(File.Exists(name), File.ReadAllLines(name), New String() {})
     End Function
 
-    ' Deletes the file that the variable names, and the numbered files beside it (sound.wav.0001, ...).
     Public Shared Sub Clear(ByVal variable As String)
-        Dim name As String = Environment.GetEnvironmentVariable(variable)
-        For Each written As String In Directory.GetFiles(Path.GetDirectoryName(name), Path.GetFileName(name) & "*")
-            File.Delete(written)
-        Next
+        File.Delete(Environment.GetEnvironmentVariable(variable))
     End Sub
 End Class

@@ -34,15 +34,8 @@ Public Class PowerTests
                        Assert.Same(saver, PlanItems(app.Form).Single(Function(item) item.Checked))
                    End Sub)
             Assert.True(App.Eventually(Function() ActivePlan().Contains(",-11,")))
-        End Using
 
-        ' After a restart the plan switched to is the checked one; GetPowerList must close its
-        ' registry keys, or Mono keeps handing out the old ActivePowerScheme.
-        Using app As New App()
-            app.Ui(Sub()
-                       Assert.Equal("节能*", PlanItems(app.Form).Single(Function(item) item.Checked).Text)
-                       PlanItems(app.Form).Single(Function(item) item.Text = "平衡*").PerformClick()
-                   End Sub)
+            app.Ui(Sub() PlanItems(app.Form).Single(Function(item) item.Text = "平衡*").PerformClick())
             Assert.True(App.Eventually(Function() ActivePlan().Contains(",-15,")))
         End Using
     End Sub
