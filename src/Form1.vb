@@ -43,14 +43,13 @@ Public Class Form1
         If (m.Msg = WM_HOTKEY And bEnableHotkeys) Then
             Select Case m.WParam.ToInt32()
                 Case 0
-                    ' lParam carries the app command in its high word. 589824 is 9 << 16 (volume
-                    ' down), 655360 is 10 << 16 (volume up) and 524288 is 8 << 16 (mute), so
-                    ' Ctrl+F9/F10/F11 map to down/up/mute.
-                    SendMessage(CType(Me.Handle, Integer), WM_APPCOMMAND, &H30292, 589824)
+                    ' lParam carries the app command in its high word, so Ctrl+F9/F10/F11 map to
+                    ' down/up/mute.
+                    SendMessage(CType(Me.Handle, Integer), WM_APPCOMMAND, &H30292, APPCOMMAND_VOLUME_DOWN << 16)
                 Case 1
-                    SendMessage(CType(Me.Handle, Integer), WM_APPCOMMAND, &H30292, 655360)
+                    SendMessage(CType(Me.Handle, Integer), WM_APPCOMMAND, &H30292, APPCOMMAND_VOLUME_UP << 16)
                 Case 2
-                    SendMessage(CType(Me.Handle, Integer), WM_APPCOMMAND, &H200EB0, 524288)
+                    SendMessage(CType(Me.Handle, Integer), WM_APPCOMMAND, &H200EB0, APPCOMMAND_VOLUME_MUTE << 16)
             End Select
         End If
         ' Every message reaches the base class, including handled hotkeys.
